@@ -115,6 +115,7 @@ Partial Class frmADIFedit
         '
         'dgvQSOs
         '
+        Me.dgvQSOs.AllowUserToAddRows = False
         Me.dgvQSOs.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle1.BackColor = System.Drawing.Color.Gainsboro

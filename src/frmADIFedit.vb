@@ -327,7 +327,7 @@ Public Class frmADIFedit
             For Each r As DataGridViewRow In Me.dgvQSOs.SelectedRows
                 cnt += 1
                 Me.UpdateProgressBar("Deleting", cnt)
-                Me.dgvQSOs.Rows.Remove(r)
+                CType(r.DataBoundItem, DataRowView).Delete()
                 Me.pgQSOs.Refresh()
             Next
 
@@ -389,7 +389,7 @@ Public Class frmADIFedit
             Return False
         End Try
     End Function
-    Private Function GetQSOfields(_qsos As List(Of String), Optional Errmsg As String = "") As Boolean
+    Private Function GetQSOfields(_qsos As List(Of String), Optional ByRef Errmsg As String = "") As Boolean
         Try
             Dim FName As String
             Dim Stpos As Integer
@@ -472,13 +472,13 @@ Public Class frmADIFedit
                 Case 1
                 Case Else
                     ' The text before the first "<" of the second record becomes the record
-                    ' separator, and every copy of it is removed from the whole body. Example:
+                    ' separator, and each copy of it that follows an "<EOR>" is removed. Example:
                     ' "<CALL:4>AAAA<EOR> <CALL:4>BBBB<EOR>" gives a separator of one space. It is
                     ' set only when at least one character precedes that tag.
                     stpos = InStr(tmpQSOs(1), "<")
                     If (stpos > 1) Then
                         Me.QSOsep = Mid(tmpQSOs(1), 1, stpos - 1)
-                        Me.QSOtext = Replace(Me.QSOtext, Me.QSOsep, "")
+                        Me.QSOtext = Replace(Me.QSOtext, EOR & Me.QSOsep, EOR)
                     End If
             End Select
             tmpQSOs = Split(Me.QSOtext, EOR)

@@ -1,0 +1,126 @@
+Public Class AdifTests
+    Implements IDisposable
+    Private Const Header As String = "Test log" & vbCrLf & "<ADIF_VER:5>3.1.4" & vbCrLf
+    Private Const Records As String =
+        "<CALL:5>K1ABC<QSO_DATE:8>20240302<TIME_ON:6>101500<NAME:10>John Smith<EOR>" & vbCrLf &
+        "<CALL:5>W2XYZ<QSO_DATE:8>20240301<TIME_ON:6>093000<COMMENT:8>nice qso<EOR>" & vbCrLf &
+        "<CALL:5>N3DEF<QSO_DATE:8>20240301<TIME_ON:6>083000<EOR>" & vbCrLf
+    Private ReadOnly Form As frmADIFedit = StartForm()
+
+    Public Sub New()
+        CloseSplash()
+    End Sub
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.Dispose()
+    End Sub
+    ''' <summary>
+    ''' Loads an ADIF text into the form as the Open button does, and returns its message.
+    ''' </summary>
+    Private Function Open(Text As String, Optional ByRef Loaded As Boolean = True) As String
+        Dim FileName As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(FileName, Text)
+        Dim Args() As Object = {FileName, ""}
+        Loaded = CBool(CallPrivate(Form, "LoadADIF", Args))
+        If Loaded Then CallPrivate(Form, "DisplayHeader", "")
+        Return CStr(Args(1))
+    End Function
+    Private Function Save(SelectedOnly As Boolean) As String
+        Dim FileName As String = IO.Path.GetTempFileName()
+        Assert.True(CBool(CallPrivate(Form, "SaveADIF", FileName, SelectedOnly, "")))
+        Return IO.File.ReadAllText(FileName)
+    End Function
+    Private ReadOnly Property Grid As DataGridView
+        Get
+            Return Find(Of DataGridView)(Form, "dgvQSOs")
+        End Get
+    End Property
+    Private Function Cells(Column As String) As String()
+        Return Grid.Rows.Cast(Of DataGridViewRow)().Select(Function(Row) Row.Cells(Column).Value.ToString()).ToArray()
+    End Function
+    Private Sub SelectRows(ParamArray Indexes() As Integer)
+        Grid.ClearSelection()
+        For Each Index As Integer In Indexes
+            Grid.Rows(Index).Selected = True
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub OpenShowsRowPerQSOColumnPerFieldSortedByDateAndTime()
+        Assert.Equal("", Open(Header & "<EOH>" & vbCrLf & Records))
+        Assert.Equal({"CALL", "QSO_DATE", "TIME_ON", "NAME", "COMMENT"}, Grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(C) C.Name))
+        Assert.Equal({"N3DEF", "W2XYZ", "K1ABC"}, Cells("CALL"))
+        Assert.Equal({"2024-03-01", "2024-03-01", "2024-03-02"}, Cells("QSO_DATE"))
+        Assert.Equal({"08:30:00", "09:30:00", "10:15:00"}, Cells("TIME_ON"))
+        Assert.Equal(Header, Find(Of TextBox)(Form, "txtHeader").Text)
+    End Sub
+    <Fact>
+    Public Sub FileWithoutHeaderShowsNoHeaderTextInRedOnYellow()
+        Open(Records)
+        Dim HeaderBox As TextBox = Find(Of TextBox)(Form, "txtHeader")
+        Assert.Equal("File does not have a header.", HeaderBox.Text)
+        Assert.Equal(Color.Red, HeaderBox.ForeColor)
+        Assert.Equal(Color.LemonChiffon, HeaderBox.BackColor)
+        Assert.Equal(3, Grid.Rows.Count)
+    End Sub
+    <Fact>
+    Public Sub SaveAllThenReopenGivesTheSameQSOsAndHeader()
+        Open(Header & "<EOH>" & vbCrLf & Records)
+        Dim Before = Grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(C) Cells(C.Name)).ToList()
+
+        Assert.Equal("", Open(Save(False)))
+        Assert.Equal(Before, Grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(C) Cells(C.Name)).ToList())
+        Assert.Equal({"", "nice qso", ""}, Cells("COMMENT"))
+        Assert.Equal({"", "", "John Smith"}, Cells("NAME"))
+        Assert.Equal(Header, Find(Of TextBox)(Form, "txtHeader").Text)
+    End Sub
+    <Fact>
+    Public Sub SaveSelectedWritesOnlyTheSelectedRows()
+        Open(Records)
+        SelectRows(0, 2)
+        Open(Save(True))
+        Assert.Equal({"K1ABC", "N3DEF"}, Cells("CALL").OrderBy(Function(C) C))
+    End Sub
+    <Fact>
+    Public Sub DeleteSelectedRemovesTheSelectedQSOsFromLaterSaves()
+        Open(Records)
+        SelectRows(0)
+        Assert.True(CBool(CallPrivate(Form, "DeleteSelectedQSOs", "")))
+        Assert.Equal({"W2XYZ", "K1ABC"}, Cells("CALL"))
+
+        Open(Save(False))
+        Assert.Equal({"W2XYZ", "K1ABC"}, Cells("CALL"))
+    End Sub
+    <Fact>
+    Public Sub RightClickRestoresDateAndTimeOrderAfterAColumnSort()
+        Open(Records)
+        Grid.Sort(Grid.Columns("CALL"), ComponentModel.ListSortDirection.Descending)
+        Assert.Equal({"W2XYZ", "N3DEF", "K1ABC"}, Cells("CALL"))
+
+        CallPrivate(Form, "dgvQSOs_MouseUp", Grid, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        Assert.Equal({"N3DEF", "W2XYZ", "K1ABC"}, Cells("CALL"))
+    End Sub
+    <Fact>
+    Public Sub BadRecordFailsTheOpenWithItsMessageAndLogErrorLogsItAndCloses()
+        Dim Loaded As Boolean
+        Dim Message As String = Open("<CALL:5>K1ABC<BAD>x<EOR>", Loaded)
+        Assert.False(Loaded)
+        Assert.NotEqual("", Message)
+
+        ' LogError shows a modal message box: close it from a timer.
+        Dim Closer As New Timer With {.Interval = 100}
+        AddHandler Closer.Tick,
+            Sub()
+                For Each Box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(F) F.Modal).ToList()
+                    Closer.Stop()
+                    Box.Close()
+                Next
+            End Sub
+        Closer.Start()
+        Form.LogError(New ApplicationException(Message))
+        Closer.Dispose()
+
+        Dim Log As String = IO.File.ReadAllText(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "ADIFEditErrorLog.txt"))
+        Assert.EndsWith("System.ApplicationException: " & Message & vbCrLf & vbCrLf, Log)
+        Assert.False(Form.Visible)
+    End Sub
+End Class
