@@ -21,13 +21,16 @@ Public Class AdifTests
         IO.File.WriteAllText(FileName, Text)
         Dim Args() As Object = {FileName, ""}
         Loaded = CBool(CallPrivate(Form, "LoadADIF", Args))
+        IO.File.Delete(FileName)
         If Loaded Then CallPrivate(Form, "DisplayHeader", "")
         Return CStr(Args(1))
     End Function
     Private Function Save(SelectedOnly As Boolean) As String
         Dim FileName As String = IO.Path.GetTempFileName()
         Assert.True(CBool(CallPrivate(Form, "SaveADIF", FileName, SelectedOnly, "")))
-        Return IO.File.ReadAllText(FileName)
+        Dim Text As String = IO.File.ReadAllText(FileName)
+        IO.File.Delete(FileName)
+        Return Text
     End Function
     Private ReadOnly Property Grid As DataGridView
         Get
@@ -36,6 +39,12 @@ Public Class AdifTests
     End Property
     Private Function Cells(Column As String) As String()
         Return Grid.Rows.Cast(Of DataGridViewRow)().Select(Function(Row) Row.Cells(Column).Value.ToString()).ToArray()
+    End Function
+    ''' <summary>
+    ''' Every column's cells, in grid order.
+    ''' </summary>
+    Private Function Table() As List(Of String())
+        Return Grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(C) Cells(C.Name)).ToList()
     End Function
     Private Sub SelectRows(ParamArray Indexes() As Integer)
         Grid.ClearSelection()
@@ -65,10 +74,10 @@ Public Class AdifTests
     <Fact>
     Public Sub SaveAllThenReopenGivesTheSameQSOsAndHeader()
         Open(Header & "<EOH>" & vbCrLf & Records)
-        Dim Before = Grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(C) Cells(C.Name)).ToList()
+        Dim Before As List(Of String()) = Table()
 
         Assert.Equal("", Open(Save(False)))
-        Assert.Equal(Before, Grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(C) Cells(C.Name)).ToList())
+        Assert.Equal(Before, Table())
         Assert.Equal({"", "nice qso", ""}, Cells("COMMENT"))
         Assert.Equal({"", "", "John Smith"}, Cells("NAME"))
         Assert.Equal(Header, Find(Of TextBox)(Form, "txtHeader").Text)
