@@ -81,11 +81,9 @@ Public Class ProgramInformation
   Public ReadOnly Property Trademark() As String = My.Application.Info.Trademark
 
   ''' <summary>
-  ''' Property initializers run in declaration order before the constructor body, so this always
-  ''' uses the initial NrDots of 2, never the N passed to New; NrDots must stay declared above this
-  ''' line.
+  ''' Set in New, after NrDots takes the N passed to it.
   ''' </summary>
-  Public ReadOnly Property Version As String = GetProgramVersion(NrDots)
+  Public ReadOnly Property Version As String
   Public ReadOnly Property Website() As String
     Get
       Return (propWebsite)
@@ -98,6 +96,7 @@ Public Class ProgramInformation
                  Optional ByVal MyPhone As String = Nothing,
                  Optional ByVal MyWebsite As String = Nothing)
     NrDots = N
+    Version = GetProgramVersion(NrDots)
     If Not IsNothing(MyAuthor) Then propAuthor = MyAuthor
     If Not IsNothing(MyAddress) Then propAddress = MyAddress
     If Not IsNothing(MyPhone) Then propPhone = MyPhone
@@ -126,7 +125,7 @@ Public Class ProgramInformation
       End If
     End If
     If s_Copyright Like "*(*)" Then
-      Dim LeftParen As Integer = InStr(s_Copyright, "(")
+      Dim LeftParen As Integer = InStrRev(s_Copyright, "(")
       propCopyright = Trim(Left(s_Copyright, LeftParen - 1))
       Dim MyReleaseDate As String = Mid(s_Copyright, LeftParen + 1)
       MyReleaseDate = Left(MyReleaseDate, Len(MyReleaseDate) - 1)

@@ -5,6 +5,8 @@ Public Class StartTests
         Try
             Assert.Matches("^ADIF Editor by N0CALL \(v\d+\.\d+\.\d+\)$", Find(Of Label)(Form, "lblTitle").Text)
             Assert.Equal("No File Selected.", Find(Of TextBox)(Form, "txtFile").Text)
+            ' A dot count other than the form's 2 shortens the version.
+            Assert.Matches("^\d+$", New ProgramInformation(0).Version)
             Dim Splash As AboutDonate = Application.OpenForms.OfType(Of AboutDonate)().Single()
             Assert.True(Splash.Visible)
             Assert.False(Splash.Modal)
