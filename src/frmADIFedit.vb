@@ -136,6 +136,8 @@ Public Class frmADIFedit
     End Sub
     Private Sub tsbtnSave_Click(sender As Object, e As EventArgs) Handles tsbtnSaveAll.Click
         Try
+            Dim ErrMsg As String = ""
+
             ' Determine and set initial directory.
             If (String.IsNullOrEmpty(My.Settings.SavePath) OrElse Not IO.Directory.Exists(My.Settings.SavePath)) Then
                 dlgSave.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
@@ -154,7 +156,7 @@ Public Class frmADIFedit
             My.Settings.SavePath = IO.Path.GetDirectoryName(Me.dlgSave.FileName)
 
             ' Save to new file.
-            Call SaveADIF(dlgSave.FileName, False)
+            If Not SaveADIF(dlgSave.FileName, False, ErrMsg) Then Throw New ApplicationException(ErrMsg)
 
         Catch ex As Exception
             LogError(ex)
@@ -162,6 +164,8 @@ Public Class frmADIFedit
     End Sub
     Private Sub btnSaveSelected_Click(sender As Object, e As EventArgs) Handles btnSaveSelected.Click
         Try
+            Dim ErrMsg As String = ""
+
             ' Determine and set initial directory.
             If (String.IsNullOrEmpty(My.Settings.SavePath) OrElse Not IO.Directory.Exists(My.Settings.SavePath)) Then
                 dlgSave.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
@@ -179,7 +183,7 @@ Public Class frmADIFedit
                 My.Settings.SavePath = IO.Path.GetDirectoryName(dlgSave.FileName)
 
                 ' Save selected QSOs to file.
-                Call SaveADIF(dlgSave.FileName, True)
+                If Not SaveADIF(dlgSave.FileName, True, ErrMsg) Then Throw New ApplicationException(ErrMsg)
             End If
 
             ' Clear selected rows.
@@ -191,9 +195,9 @@ Public Class frmADIFedit
     End Sub
     Private Sub dgvQSOs_MouseUp(sender As Object, e As MouseEventArgs) Handles dgvQSOs.MouseUp
         ' A right click restores date/time order after sorting by a column header. Fixed-width
-        ' "YYYY-MM-DD" and "HH:MM:SS" strings sort chronologically as text. Both columns must
-        ' exist in the loaded table.
-        If (e.Button = MouseButtons.Right) Then
+        ' "YYYY-MM-DD" and "HH:MM:SS" strings sort chronologically as text. It does nothing before
+        ' a file is loaded or when the loaded table lacks either column.
+        If (e.Button = MouseButtons.Right) AndAlso Me.QSOview IsNot Nothing AndAlso Me.QSOview.Table.Columns.Contains("QSO_DATE") AndAlso Me.QSOview.Table.Columns.Contains("TIME_ON") Then
             ' Sort data view.
             Me.QSOview.Sort = "QSO_DATE, TIME_ON"
         End If
@@ -431,7 +435,9 @@ Public Class frmADIFedit
             ' Read entire file.
             Me.FileText = IO.File.ReadAllText(_file)
 
-            ' Separate header from body (if exists).
+            ' Separate header from body (if exists). Tags ignore case, so "<eoh>" ends a header
+            ' as "<EOH>" does.
+            Me.FileText = Replace(Me.FileText, EOH, EOH, 1, -1, CompareMethod.Text)
             If (Strings.Left(Me.FileText, 1) <> "<") And (InStr(Me.FileText, EOH) > 0) Then
                 Dim tmp() As String = Split(Me.FileText, EOH)
                 Me.HeaderText = tmp(0)

@@ -46,6 +46,9 @@ Public Class AdifTests
     Private Function Table() As List(Of String())
         Return Grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(C) Cells(C.Name)).ToList()
     End Function
+    Private Function ErrorLog() As String
+        Return IO.File.ReadAllText(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "ADIFEditErrorLog.txt"))
+    End Function
     Private Sub SelectRows(ParamArray Indexes() As Integer)
         Grid.ClearSelection()
         For Each Index As Integer In Indexes
@@ -61,6 +64,10 @@ Public Class AdifTests
         Assert.Equal({"2024-03-01", "2024-03-01", "2024-03-02"}, Cells("QSO_DATE"))
         Assert.Equal({"08:30:00", "09:30:00", "10:15:00"}, Cells("TIME_ON"))
         Assert.Equal(Header, Find(Of TextBox)(Form, "txtHeader").Text)
+
+        Open(Header & "<eoh>" & vbCrLf & Records)
+        Assert.Equal(Header, Find(Of TextBox)(Form, "txtHeader").Text)
+        Assert.Equal(5, Grid.Columns.Count)
     End Sub
     <Fact>
     Public Sub FileWithoutHeaderShowsNoHeaderTextInRedOnYellow()
@@ -101,11 +108,18 @@ Public Class AdifTests
     End Sub
     <Fact>
     Public Sub RightClickRestoresDateAndTimeOrderAfterAColumnSort()
+        Dim RightClick As Action = Sub() CallPrivate(Form, "dgvQSOs_MouseUp", Grid, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        ' Before a file is loaded, and with a file that lacks TIME_ON, it changes nothing.
+        RightClick()
+        Open("<CALL:5>K1ABC<QSO_DATE:8>20240302<EOR><CALL:5>W2XYZ<QSO_DATE:8>20240301<EOR>")
+        RightClick()
+        Assert.Equal({"K1ABC", "W2XYZ"}, Cells("CALL"))
+
         Open(Records)
         Grid.Sort(Grid.Columns("CALL"), ComponentModel.ListSortDirection.Descending)
         Assert.Equal({"W2XYZ", "N3DEF", "K1ABC"}, Cells("CALL"))
 
-        CallPrivate(Form, "dgvQSOs_MouseUp", Grid, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        RightClick()
         Assert.Equal({"N3DEF", "W2XYZ", "K1ABC"}, Cells("CALL"))
     End Sub
     <Fact>
@@ -115,21 +129,23 @@ Public Class AdifTests
         Assert.False(Loaded)
         Assert.NotEqual("", Message)
 
-        ' LogError shows a modal message box: close it from a timer.
-        Dim Closer As New Timer With {.Interval = 100}
-        AddHandler Closer.Tick,
-            Sub()
-                For Each Box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(F) F.Modal).ToList()
-                    Closer.Stop()
-                    Box.Close()
-                Next
-            End Sub
-        Closer.Start()
-        Form.LogError(New ApplicationException(Message))
-        Closer.Dispose()
+        ' LogError shows a modal message box.
+        Answer(Sub() Form.LogError(New ApplicationException(Message)))
 
-        Dim Log As String = IO.File.ReadAllText(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "ADIFEditErrorLog.txt"))
-        Assert.EndsWith("System.ApplicationException: " & Message & vbCrLf & vbCrLf, Log)
+        Assert.EndsWith("System.ApplicationException: " & Message & vbCrLf & vbCrLf, ErrorLog())
+        Assert.False(Form.Visible)
+    End Sub
+    <Theory>
+    <InlineData("tsbtnSaveAll")>
+    <InlineData("btnSaveSelected")>
+    Public Sub SaveToAnUnwritableFileIsLoggedAndCloses(Button As String)
+        Open(Records)
+        SelectRows(0)
+        ' No user, root included, can create a file in /proc/self.
+        Answer(Sub() ClickToolButton(Form, Button), "/proc/self/qsos.adi")
+
+        ' The log's last entry names the file.
+        Assert.Matches("/proc/self/qsos\.adi[^*]*$", ErrorLog())
         Assert.False(Form.Visible)
     End Sub
 End Class

@@ -24,6 +24,28 @@ Module FormDriver
         Find(Of ToolStrip)(Form, "tsMain").Items(Name).PerformClick()
     End Sub
     ''' <summary>
+    ''' Runs Start, answering each modal form it opens: a file dialog takes FileName and its accept
+    ''' button, and any other, such as a message box, is closed.
+    ''' </summary>
+    Sub Answer(Start As Action, Optional FileName As String = "")
+        Dim Answerer As New Timer With {.Interval = 100}
+        AddHandler Answerer.Tick,
+            Sub()
+                For Each Modal As Form In Application.OpenForms.Cast(Of Form)().Where(Function(F) F.Modal).ToList()
+                    Dim NameBox As ComboBox = Modal.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown)
+                    If NameBox Is Nothing Then
+                        Modal.Close()
+                    Else
+                        NameBox.Text = FileName
+                        CType(Modal.AcceptButton, Button).PerformClick()
+                    End If
+                Next
+            End Sub
+        Answerer.Start()
+        Start()
+        Answerer.Dispose()
+    End Sub
+    ''' <summary>
     ''' Calls a private method of the form; ByRef arguments come back in Args.
     ''' </summary>
     Function CallPrivate(Form As frmADIFedit, Name As String, ParamArray Args() As Object) As Object
