@@ -134,7 +134,7 @@ Public Class frmADIFedit
             LogError(ex)
         End Try
     End Sub
-    Private Sub tsbtnSave_Click(sender As Object, e As EventArgs) Handles tsbtnSaveAll.Click
+    Private Sub tsbtnSaveAll_Click(sender As Object, e As EventArgs) Handles tsbtnSaveAll.Click
         Try
             Dim ErrMsg As String = ""
 
@@ -697,7 +697,7 @@ Public Class frmADIFedit
         Try
             Dim tmp() As String
             Dim QSOtext As String = ""
-            Dim roww As Integer = 0
+            Dim cnt As Integer = 0
 
             ' Convert data view to text.
             Me.QSOs = New List(Of String)
@@ -710,8 +710,8 @@ Public Class frmADIFedit
 
                 ' Loop through selected rows in grid and add to QSOs list.
                 For Each r As DataGridViewRow In Me.dgvQSOs.SelectedRows
-                    roww = roww + 1
-                    Me.UpdateProgressBar("Saving", roww)
+                    cnt = cnt + 1
+                    Me.UpdateProgressBar("Saving", cnt)
                     If Not Me.QSOtoString(r, QSOtext, Errmsg) Then Throw New ApplicationException(Errmsg)
                     Me.QSOs.Add(QSOtext)
                 Next
@@ -724,8 +724,8 @@ Public Class frmADIFedit
 
                 ' Loop through every row and add to QSOs list.
                 For Each r As DataGridViewRow In Me.dgvQSOs.Rows
-                    roww = roww + 1
-                    Me.UpdateProgressBar("Saving", roww)
+                    cnt = cnt + 1
+                    Me.UpdateProgressBar("Saving", cnt)
                     If Not Me.QSOtoString(r, QSOtext, Errmsg) Then Throw New ApplicationException(Errmsg)
                     Me.QSOs.Add(QSOtext)
                 Next
