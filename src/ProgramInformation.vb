@@ -45,7 +45,6 @@ Public Class ProgramInformation
   Public ReadOnly Property GUID As String
     Get
       Dim info As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
-      Dim id As New System.Guid()
       Dim attribute As System.Runtime.InteropServices.GuidAttribute =
         DirectCast(System.Attribute.GetCustomAttribute(info,
                     GetType(System.Runtime.InteropServices.GuidAttribute)),

@@ -487,7 +487,6 @@ Public Class frmADIFedit
                         Me.QSOtext = Replace(Me.QSOtext, EOR & Me.QSOsep, EOR)
                     End If
             End Select
-            tmpQSOs = Split(Me.QSOtext, EOR)
 
             ' Add QSOs to list.
             Me.QSOs = New List(Of String)
@@ -695,7 +694,6 @@ Public Class frmADIFedit
     ''' </summary>
     Private Function SaveADIF(_file As String, SelectedOnly As Boolean, Optional ByRef Errmsg As String = "") As Boolean
         Try
-            Dim tmp() As String
             Dim QSOtext As String = ""
             Dim cnt As Integer = 0
 
@@ -735,10 +733,9 @@ Public Class frmADIFedit
             Me.pnlProgress.Visible = False
 
             ' Create new ADIF text including header.
-            tmp = Me.QSOs.ToArray
             ' Each record already ends with "<EOR>" and CRLF, so joining with a space makes every
             ' record after the first start with one space.
-            QSOtext = Join(tmp, " ")
+            QSOtext = Join(Me.QSOs.ToArray, " ")
             ' The header written is HeaderText as read at load, not the text in txtHeader,
             ' followed by "<EOH>" and CRLF. It is left out when the file had no header.
             If Not String.IsNullOrEmpty(Me.HeaderText) AndAlso Me.HeaderText <> NO_HEADER Then QSOtext = Me.HeaderText & EOH & vbCrLf & QSOtext
